@@ -2,6 +2,7 @@
 ' Each job of Form1, worked through its own controls as a user would.
 '============================
 Public Class FormJobsTests
+    Implements IDisposable
     Const pi As Double = 3.141592653589793
     ' Test signal: C1 = 2*cos(2*pi*t/T + Phi) + 5, sampled every StepT, rounded to 4 decimals.
     Const T As Double = 0.00073
@@ -10,6 +11,10 @@ Public Class FormJobsTests
     Const StepT As Double = 0.000025
     Private ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "mf" & Guid.NewGuid().ToString("N"))).FullName
     Private ReadOnly C1 As Double() = Enumerable.Range(0, Rows).Select(Function(i) Math.Round(2 * Math.Cos(2 * pi * i * StepT / T + Phi) + 5, 4)).ToArray()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Folder, True)
+    End Sub
 
     Private Function DataFile(ParamArray lines As String()) As String
         Dim file = Path.Combine(Folder, "data.txt")
