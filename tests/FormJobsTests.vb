@@ -125,6 +125,7 @@ Public Class FormJobsTests
         Assert.Equal(Format(C1.Min(), "0.000000E+00"), Box(form, "TextBox12"))
         Assert.Equal(Format(C1.Max(), "0.000000E+00"), Box(form, "TextBox13"))
     End Sub
+
     <Fact>
     Sub PlotC1t_DrawsLowestAtBottomAndHighestAtTop()
         Dim form = Loaded(SignalFile())
@@ -160,6 +161,7 @@ Public Class FormJobsTests
         Click(form, "Button6")
         Assert.Equal(Box(form, "TextBox2"), Box(form, "TextBox7"))
     End Sub
+
     <Fact>
     Sub PlotC1x_ScoresAndDrawsTheFold()
         Dim form = Loaded(SignalFile())
