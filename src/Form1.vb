@@ -54,13 +54,14 @@ Public Class Form1
         OpenFileDialog1.InitialDirectory = Application.StartupPath + "\Data"
         OpenFileDialog1.Filter = "Text (*.txt)|*.txt|All Files (*.*)|*.*"
         OpenFileDialog1.FilterIndex = 2
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Me.Cursor = Cursors.Default : Exit Sub
         sFileName = OpenFileDialog1.FileName
 
         s = ReadAllText(sFileName)
+        If Not s.EndsWith(vbCrLf) Then s = s + vbCrLf
 
-        ' The file needs a header line, and every line needs CrLf, the last one included. Example:
-        ' a header plus 3 data lines gives 5 pieces, so 3 rows.
+        ' The file needs a header line, and every line ends with CrLf, the last one added above if
+        ' missing. Example: a header plus 3 data lines gives 5 pieces, so 3 rows.
         _Rows_ = s.Split(vbCrLf).Length - 2
 
         ReDim t_Array(_Rows_ - 1)
@@ -194,7 +195,7 @@ Public Class Form1
         SaveFileDialog1.InitialDirectory = Application.StartupPath + "\Data"
         SaveFileDialog1.Filter = "Text (*.txt)|*.txt|All Files (*.*)|*.*"
         SaveFileDialog1.FilterIndex = 1
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         sFileName = SaveFileDialog1.FileName
 
         Dim s_save As String = ""
@@ -266,7 +267,7 @@ Public Class Form1
         SaveFileDialog1.InitialDirectory = Application.StartupPath + "\Data"
         SaveFileDialog1.Filter = "Text (*.txt)|*.txt|All Files (*.*)|*.*"
         SaveFileDialog1.FilterIndex = 1
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         sFileName = SaveFileDialog1.FileName
 
         Dim s_save As String = ""
@@ -367,7 +368,7 @@ Public Class Form1
         SaveFileDialog1.InitialDirectory = Application.StartupPath + "\Data"
         SaveFileDialog1.Filter = "Text (*.txt)|*.txt|All Files (*.*)|*.*"
         SaveFileDialog1.FilterIndex = 1
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         sFileName = SaveFileDialog1.FileName
 
         Dim s_save As String = ""
@@ -511,7 +512,7 @@ Public Class Form1
         SaveFileDialog1.InitialDirectory = Application.StartupPath + "\Data"
         SaveFileDialog1.Filter = "Image (*.png)|*.png|All Files (*.*)|*.*"
         SaveFileDialog1.FilterIndex = 1
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         sFileName = SaveFileDialog1.FileName
         TakeScreenShot(PictureBox2).Save(SaveFileDialog1.FileName, ImageFormat.Png)
     End Sub

@@ -34,7 +34,7 @@ Public Class FormJobsTests
         Return form
     End Function
 
-    ' Runs the action while a timer answers its open or save dialog with the path.
+    ' Runs the action while a timer answers its open or save dialog with the path, or cancels it for Nothing.
     Private Shared Sub Through(file As String, action As Action)
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,
@@ -42,8 +42,8 @@ Public Class FormJobsTests
                 Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
                 If dialog Is Nothing Then Return
                 timer.Stop()
-                Inside(Of ComboBox)(dialog).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                Inside(Of Button)(dialog).First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+                If file IsNot Nothing Then Inside(Of ComboBox)(dialog).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                Inside(Of Button)(dialog).First(Function(b) If(file Is Nothing, {"Cancel"}, {"Open", "Save"}).Contains(b.Text.Replace("&", ""))).PerformClick()
             End Sub
         timer.Start()
         Try
@@ -118,7 +118,13 @@ Public Class FormJobsTests
 
     <Fact>
     Sub Data_ShowsRowsPathAndC1Range()
+        Dim cancelled As New Form1()
+        cancelled.Show()
+        Through(Nothing, Sub() Mouse(cancelled, "Button1", MouseButtons.Left, 5))
+        Assert.Equal(Cursors.Default, cancelled.Cursor)
         Dim file = SignalFile()
+        ' A last line with no line break is still a row.
+        IO.File.WriteAllText(file, IO.File.ReadAllText(file).TrimEnd())
         Dim form = Loaded(file)
         Assert.Equal("File ROWs = 300", Box(form, "Label4"))
         Assert.Equal("File path: " & file, Box(form, "Label11"))
@@ -180,6 +186,7 @@ Public Class FormJobsTests
         Dim form = Loaded(SignalFile())
         form.Controls("TextBox4").Text = CStr(T)
         Click(form, "Button3")
+        Through(Nothing, Sub() Click(form, "Button8"))
         Click(form, "Button9")
         Assert.Equal("Err_fi", Box(form, "Label1"))
         Dim best = CDbl(Box(form, "TextBox6"))
@@ -216,6 +223,7 @@ Public Class FormJobsTests
         Dim form = Loaded(SignalFile())
         Enter(form, CStr(T), CStr(Phi))
         Click(form, "Button11")
+        Through(Nothing, Sub() Click(form, "Button13"))
         Click(form, "Button12")
         Assert.Equal("Err_T0", Box(form, "Label1"))
         Dim best = CDbl(Box(form, "TextBox11"))
@@ -256,6 +264,7 @@ Public Class FormJobsTests
     Sub SaveC1x_WritesTheFoldSortedByX()
         Dim form = Loaded(SignalFile())
         Click(form, "Button6")
+        Through(Nothing, Sub() Click(form, "Button4"))
         Dim file = Path.Combine(Folder, "c1_x.txt")
         Through(file, Sub() Click(form, "Button4"))
         Dim pairs = IO.File.ReadAllLines(file).Select(Function(l) l.Split(","c).Select(Function(v) CDbl(v)).ToArray()).ToArray()
@@ -268,6 +277,7 @@ Public Class FormJobsTests
     Sub PrintC1x_SavesAPngOfThePlot()
         Dim form = Loaded(SignalFile())
         Click(form, "Button6")
+        Through(Nothing, Sub() Click(form, "Button18"))
         Dim file = Path.Combine(Folder, "c1_x.png")
         Through(file, Sub() Click(form, "Button18"))
         Using png = Drawing.Image.FromFile(file)
