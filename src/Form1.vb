@@ -132,7 +132,8 @@ Public Class Form1
             Next
         Catch ex As Exception
         End Try
-        Printer.Dispose()
+        Printer.Dispose() : FillPixel.Dispose()
+        If PictureBox1.BackgroundImage IsNot Nothing Then PictureBox1.BackgroundImage.Dispose()
         PictureBox1.BackgroundImage = BackgroundImg
         PictureBox1.Refresh()
     End Sub
@@ -185,7 +186,8 @@ Public Class Form1
             Next
         Catch ex As Exception
         End Try
-        Printer_1.Dispose()
+        Printer_1.Dispose() : FillPixel_1.Dispose()
+        If PictureBox2.BackgroundImage IsNot Nothing Then PictureBox2.BackgroundImage.Dispose()
         PictureBox2.BackgroundImage = BackgroundImg_1
         PictureBox2.Refresh()
     End Sub
@@ -316,7 +318,8 @@ Public Class Form1
             Next
         Catch ex As Exception
         End Try
-        Printer_2.Dispose()
+        Printer_2.Dispose() : FillPixel_2.Dispose()
+        If PictureBox1.BackgroundImage IsNot Nothing Then PictureBox1.BackgroundImage.Dispose()
         PictureBox1.BackgroundImage = BackgroundImg_2
         PictureBox1.Refresh()
     End Sub
@@ -483,7 +486,8 @@ Public Class Form1
             Next
         Catch ex As Exception
         End Try
-        Printer_3.Dispose()
+        Printer_3.Dispose() : FillPixel_3.Dispose()
+        If PictureBox1.BackgroundImage IsNot Nothing Then PictureBox1.BackgroundImage.Dispose()
         PictureBox1.BackgroundImage = BackgroundImg_3
         PictureBox1.Refresh()
     End Sub
@@ -561,7 +565,9 @@ Public Class Form1
                 TextBox14.Text = Format(t_left, "0.000000E+00")
                 ' Lines drawn with CreateGraphics are not kept in the background image. A Refresh
                 ' erases them.
-                PictureBox1.CreateGraphics.DrawLine(NewPen_1, e.X, 0, e.X, 250)
+                Dim Marker_1 As Graphics = PictureBox1.CreateGraphics
+                Marker_1.DrawLine(NewPen_1, e.X, 0, e.X, 250)
+                Marker_1.Dispose()
             End If
         End If
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
@@ -569,9 +575,12 @@ Public Class Form1
             If t_plot = True Then
                 t_right = t_min + e.X / 500 * (t_max - t_min) '  in ms 
                 TextBox15.Text = Format((t_right), "0.000000E+00")
-                PictureBox1.CreateGraphics.DrawLine(NewPen_2, e.X, 0, e.X, 250)
+                Dim Marker_2 As Graphics = PictureBox1.CreateGraphics
+                Marker_2.DrawLine(NewPen_2, e.X, 0, e.X, 250)
+                Marker_2.Dispose()
             End If
         End If
+        NewPen_1.Dispose() : NewPen_2.Dispose()
     End Sub
 
     'PictureBox2_MouseDown
@@ -584,14 +593,19 @@ Public Class Form1
             ' Inverse of the x mapping used when plotting: 0 px gives -1 and 500 px gives 1.
             x_left = -1 + e.X / 500 * 2
             TextBox17.Text = Format(x_left, "0.000000E+00")
-            PictureBox2.CreateGraphics.DrawLine(NewPen_1, e.X, 0, e.X, 250)
+            Dim Marker_1 As Graphics = PictureBox2.CreateGraphics
+            Marker_1.DrawLine(NewPen_1, e.X, 0, e.X, 250)
+            Marker_1.Dispose()
         End If
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             nStart_End(1) = e.X
             x_right = -1 + e.X / 500 * 2
             TextBox16.Text = Format((x_right), "0.000000E+00")
-            PictureBox2.CreateGraphics.DrawLine(NewPen_2, e.X, 0, e.X, 250)
+            Dim Marker_2 As Graphics = PictureBox2.CreateGraphics
+            Marker_2.DrawLine(NewPen_2, e.X, 0, e.X, 250)
+            Marker_2.Dispose()
         End If
+        NewPen_1.Dispose() : NewPen_2.Dispose()
     End Sub
 
     'Dist by Plot (period)
