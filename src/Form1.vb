@@ -107,7 +107,6 @@ Public Class Form1
         fi_plot = False
         T0_plot = False
         Label1.Text = "C1_t"
-        Dim FillPixel As Bitmap = New Bitmap(500, 250)
         Dim BackgroundImg = New Bitmap(500, 250)
         Dim Printer As Graphics = Graphics.FromImage(BackgroundImg)
         Dim y_scale As Double
@@ -132,7 +131,7 @@ Public Class Form1
             Next
         Catch ex As Exception
         End Try
-        Printer.Dispose() : FillPixel.Dispose()
+        Printer.Dispose()
         If PictureBox1.BackgroundImage IsNot Nothing Then PictureBox1.BackgroundImage.Dispose()
         PictureBox1.BackgroundImage = BackgroundImg
         PictureBox1.Refresh()
@@ -153,7 +152,6 @@ Public Class Form1
         fi0 = TextBox5.Text
         TextBox2.Text = Format(_Err_(T0, fi0), "0.000000E+00")
         Dim grayPen As New Pen(Color.Black, 1)
-        Dim FillPixel_1 As Bitmap = New Bitmap(500, 250)
         Dim BackgroundImg_1 = New Bitmap(500, 250)
         Dim Printer_1 As Graphics = Graphics.FromImage(BackgroundImg_1)
         Printer_1.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
@@ -186,7 +184,7 @@ Public Class Form1
             Next
         Catch ex As Exception
         End Try
-        Printer_1.Dispose() : FillPixel_1.Dispose()
+        Printer_1.Dispose()
         If PictureBox2.BackgroundImage IsNot Nothing Then PictureBox2.BackgroundImage.Dispose()
         PictureBox2.BackgroundImage = BackgroundImg_1
         PictureBox2.Refresh()
@@ -244,13 +242,12 @@ Public Class Form1
         T0 = TextBox4.Text
         Dim fi0_min As Double = 0
         ' This local fi0 hides the field, so the scan leaves the field fi0 unchanged.
-        Dim fi0, fi0_step As Double
+        Dim fi0 As Double
         ' Scans fi0 from 0 to pi inclusive, giving fi_N + 1 points at a step of pi/1000. Adding pi
         ' to fi0 only flips the sign of x. That reverses the sorted order and leaves the error
         ' unchanged, so [0, pi] covers every distinct value.
         ReDim fi0_Array(fi_N)
         ReDim fi0_Err_Array(fi_N)
-        fi0_step = 0
         For i As Integer = 0 To fi_N
             fi0 = pi * i / fi_N
             _Err = _Err_(T0, fi0)
@@ -288,7 +285,6 @@ Public Class Form1
         T0_plot = False
         Label1.Text = "Err_fi"
 
-        Dim FillPixel_2 As Bitmap = New Bitmap(500, 250)
         Dim BackgroundImg_2 = New Bitmap(500, 250)
         Dim Printer_2 As Graphics = Graphics.FromImage(BackgroundImg_2)
         Printer_2.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
@@ -318,7 +314,7 @@ Public Class Form1
             Next
         Catch ex As Exception
         End Try
-        Printer_2.Dispose() : FillPixel_2.Dispose()
+        Printer_2.Dispose()
         If PictureBox1.BackgroundImage IsNot Nothing Then PictureBox1.BackgroundImage.Dispose()
         PictureBox1.BackgroundImage = BackgroundImg_2
         PictureBox1.Refresh()
@@ -459,7 +455,6 @@ Public Class Form1
         T0_plot = True
         Label1.Text = "Err_T0"
 
-        Dim FillPixel_3 As Bitmap = New Bitmap(500, 250)
         Dim BackgroundImg_3 = New Bitmap(500, 250)
         Dim Printer_3 As Graphics = Graphics.FromImage(BackgroundImg_3)
         Printer_3.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
@@ -486,7 +481,7 @@ Public Class Form1
             Next
         Catch ex As Exception
         End Try
-        Printer_3.Dispose() : FillPixel_3.Dispose()
+        Printer_3.Dispose()
         If PictureBox1.BackgroundImage IsNot Nothing Then PictureBox1.BackgroundImage.Dispose()
         PictureBox1.BackgroundImage = BackgroundImg_3
         PictureBox1.Refresh()
