@@ -8,7 +8,7 @@ Imports System.Drawing.Imaging
 '============================
 Public Class Form1
 '============================
-    Const pi As Double = 3.141592653589793
+    Const pi As Double = Math.PI
 
     Private _Rows_ As Integer = 0
     Private nStart_End(1) As Integer

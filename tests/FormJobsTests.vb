@@ -3,7 +3,7 @@
 '============================
 Public Class FormJobsTests
     Implements IDisposable
-    Const pi As Double = 3.141592653589793
+    Const pi As Double = Math.PI
     ' Test signal: C1 = 2*cos(2*pi*t/T + Phi) + 5, sampled every StepT, rounded to 4 decimals.
     Const T As Double = 0.00073
     Const Phi As Double = 1.0
