@@ -151,7 +151,7 @@ Public Class Form1
         T0 = TextBox4.Text
         fi0 = TextBox5.Text
         TextBox2.Text = Format(_Err_(T0, fi0), "0.000000E+00")
-        Dim grayPen As New Pen(Color.Black, 1)
+        Dim blackPen As New Pen(Color.Black, 1)
         Dim BackgroundImg_1 = New Bitmap(500, 250)
         Dim Printer_1 As Graphics = Graphics.FromImage(BackgroundImg_1)
         Printer_1.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
@@ -161,10 +161,10 @@ Public Class Form1
 
         ' Long ticks every 50 px mark steps of 0.2 in x. The short ticks below mark 0.1.
         For k As Integer = 0 To 10
-            Printer_1.DrawLine(grayPen, k * 50, 0, k * 50, 8)
+            Printer_1.DrawLine(blackPen, k * 50, 0, k * 50, 8)
         Next
         For k As Integer = 0 To 9
-            Printer_1.DrawLine(grayPen, 25 + k * 50, 0, 25 + k * 50, 4)
+            Printer_1.DrawLine(blackPen, 25 + k * 50, 0, 25 + k * 50, 4)
         Next
 
         Dim min_C1 As Double = 1000000
