@@ -490,17 +490,17 @@ Public Class Form1
 
     'Button17_recurs cycle
     Private Sub Button17_Click(sender As System.Object, e As System.EventArgs) Handles Button17.Click
-        Dim Err_cycl As Integer = 0
+        Dim N_cycl As Integer = 0
         Dim del_Err As Double = 1000000
         ' Stops after 5 cycles or when del_Err < 1e-12. del_Err is the error after the fi0 step
         ' minus the error after the T0 step, so a negative value also ends the loop. The two steps
         ' pass their results through TextBox4 and TextBox5.
-        While Not (Err_cycl > 4 Or del_Err < 0.000000000001)
+        While Not (N_cycl > 4 Or del_Err < 0.000000000001)
             Call recurs_fi0()
             Call recurs_T0()
             del_Err = Error_fi0 - Error_T0
-            Err_cycl = Err_cycl + 1
-            TextBox19.Text = Err_cycl
+            N_cycl = N_cycl + 1
+            TextBox19.Text = N_cycl
         End While
         ' Re-reads T0 and fi0 from the boxes and recomputes the fold before drawing.
         Call Plot_C1_x()
@@ -605,8 +605,8 @@ Public Class Form1
 
     'Dist by Plot (period)
     Private Sub Button16_Click(sender As System.Object, e As System.EventArgs) Handles Button16.Click
-        Dim t_period As Double = x_right - x_left
-        TextBox18.Text = Format(t_period, "0.000000E+00")
+        Dim x_dist As Double = x_right - x_left
+        TextBox18.Text = Format(x_dist, "0.000000E+00")
     End Sub
 
     'Button15_Refresh Pic2
